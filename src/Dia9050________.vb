@@ -170,10 +170,9 @@ Public Class Dia_商品仕入先検索
         Dim strSQL As String = String.Empty
         Dim stock As String = String.Empty
 
-        ' The price column is picked by tab position: index 0 gives 仕入単価後1, index 4 gives 仕入単価後5.
-        ' The row read below picks its column by the tab's Tag instead, so the tab at index n must
-        ' carry Tag n+1, or the column it names is not in the result.
-        stock = "仕入単価後" & CStr(tabStock.SelectedIndex + 1)
+        ' The price column is picked by the tab's Tag (ITEMCD): Tag 1 gives 仕入単価後1, Tag 5 gives
+        ' 仕入単価後5, as the row read below and 選択 take it.
+        stock = "仕入単価後" & CStr(tabStock.TabPages(tabStock.SelectedIndex).Tag)
 
         ' Sno 1 holds suppliers with a nonzero price for this type, Sno 2 those with a zero price.
         ' Ordering by Sno and then price lists priced suppliers cheapest first and zero-price
@@ -458,6 +457,7 @@ Public Class Dia_商品仕入先検索
         ' CStr gives "0" when 商品CD was never set, so the box is never empty after load and
         ' Get_List always filters by product.
         txt_商品.Text = CStr(m_Local.int商品CD)
+        txt_メーカー.Text = CStr(m_Local.intメーカーCD)
 
         Dim strName As String = String.Empty
         Dim strMaker As String = String.Empty
