@@ -68,8 +68,9 @@ Public Class DialogTests
                                        End If
                                    Next
                                    If n < steps.Length Then
+                                       ' 手順はタイマーの外で実行する (メッセージボックスの間もタイマーが動くように)
+                                       dlg.BeginInvoke(steps(n))
                                        n += 1
-                                       steps(n - 1)()
                                    ElseIf dlg.Visible Then
                                        stayedOpen = True
                                        dlg.Close()
@@ -166,11 +167,10 @@ Public Class DialogTests
     <Fact>
     Public Sub Enterで次へShiftEnterで前へ移り入力欄は全選択される()
         Dim moved As New List(Of String)
-        Open(500, Sub() Find(Of TextBox)("txt_商品").Focus(), Sub() Press("Return"),
-                  Sub() moved.Add(dlg.ActiveControl.Name & " " & Find(Of TextBox)("txt_メーカー").SelectedText),
-                  Sub() Press("shift+Return"), Sub() moved.Add(dlg.ActiveControl.Name))
+        Dim record As Action = Sub() moved.Add(dlg.ActiveControl.Name & " " & CType(dlg.ActiveControl, TextBox).SelectedText)
+        Open(500, Sub() Find(Of TextBox)("txt_商品").Focus(), record, Sub() Press("Return"), record, Sub() Press("shift+Return"), record)
 
-        Assert.Equal({"txt_メーカー 12", "txt_商品"}, moved)
+        Assert.Equal({"txt_商品 500", "txt_メーカー 12", "txt_商品 500"}, moved)
     End Sub
 
 End Class
