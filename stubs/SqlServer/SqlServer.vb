@@ -147,9 +147,9 @@ Module SqlServer
                     pos += 10
                     If size = &HFFFF Then size = 0 Else value = Encoding.Unicode.GetString(msg, pos, size)
                 Case &H63 ' NTEXT
-                    size = Math.Max(0, BitConverter.ToInt32(msg, pos + 10))
+                    size = BitConverter.ToInt32(msg, pos + 10)
                     pos += 14
-                    If BitConverter.ToInt32(msg, pos - 4) >= 0 Then value = Encoding.Unicode.GetString(msg, pos, size)
+                    If size = -1 Then size = 0 Else value = Encoding.Unicode.GetString(msg, pos, size)
                 Case Else
                     Throw New NotSupportedException("parameter type " & type)
             End Select
