@@ -236,7 +236,7 @@ Public Class Dia_商品仕入先検索
 
         sqlConnection.Open()
 
-        Dim w_Drd As SqlClient.SqlDataReader = sqlCommand.ExecuteReader
+        Dim w_Drd As SqlClient.SqlDataReader = Nothing
 
         ' One array is reused for every row. Its order follows the grid columns 単価, 名称, TEL, FAX,
         ' 担当者, 仕入先, and 商品種別 stays empty.
@@ -244,6 +244,8 @@ Public Class Dia_商品仕入先検索
         Dim w_Flg As Boolean = False
 
         Try
+            w_Drd = sqlCommand.ExecuteReader
+
             Do While w_Drd.Read()
 
                 Dim dblCnt As Double = ValEx(CType(tabStock.TabPages(tabStock.SelectedIndex).Tag, String))
@@ -272,14 +274,14 @@ Public Class Dia_商品仕入先検索
 
             Loop
         Catch sqlErr As Exception
-            ' A failure while reading keeps the rows already added, and the count below still
-            ' reflects them.
+            ' A failure of the query leaves the list empty; one while reading keeps the rows already
+            ' added. The count below reflects either.
             MessageBox.Show(sqlErr.Message, m_Local.strAppTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             sqlCommand.Dispose()
-            ' The reader is closed before the connection it uses.
-            w_Drd.Close()
+            ' The reader, if the query ran, is closed before the connection it uses.
+            If w_Drd IsNot Nothing Then w_Drd.Close()
             w_ParamterM1 = Nothing
             w_ParamterM2 = Nothing
             sqlCommand = Nothing
@@ -347,9 +349,11 @@ Public Class Dia_商品仕入先検索
 
         sqlConnection.Open()
 
-        Dim w_Drd As SqlClient.SqlDataReader = sqlCommand.ExecuteReader
+        Dim w_Drd As SqlClient.SqlDataReader = Nothing
 
         Try
+            w_Drd = sqlCommand.ExecuteReader
+
             Do While w_Drd.Read()
                 Dim tab As New TabPage(w_Drd("名称").ToString())
                 ' Tag keeps ITEMCD as a string; ValEx reads it back as a number, 0 if it does not
@@ -361,7 +365,7 @@ Public Class Dia_商品仕入先検索
             MessageBox.Show(sqlErr.Message, m_Local.strAppTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             sqlCommand.Dispose()
-            w_Drd.Close()
+            If w_Drd IsNot Nothing Then w_Drd.Close()
             sqlCommand = Nothing
             sqlConnection.Close()
             sqlConnection.Dispose()
@@ -480,7 +484,7 @@ Public Class Dia_商品仕入先検索
 
         Dim sqlConnection As SqlClient.SqlConnection    ' SQL接続
         Dim sqlCommand As SqlClient.SqlCommand          ' SQLコマンド
-        Dim sqlDataReader As SqlClient.SqlDataReader    ' SQLデータリーダー
+        Dim sqlDataReader As SqlClient.SqlDataReader = Nothing  ' SQLデータリーダー
         Dim sqlParamater As Object                      ' SQLパラメーター
         Dim sqlBuffer As String = String.Empty          ' データ作業用バッファ
 
@@ -523,39 +527,41 @@ Public Class Dia_商品仕入先検索
         ' SQLパラーメータをコマンドに設定
         sqlCommand.Parameters.Add(sqlParamater)
 
-        ' SQLコマンド実行
-        sqlDataReader = sqlCommand.ExecuteReader()
+        Try
+            ' SQLコマンド実行
+            sqlDataReader = sqlCommand.ExecuteReader()
 
-        ' Stays False when the product is missing, invalid or deleted; only the first row is read.
-        Get_商品名 = False
+            ' Stays False when the product is missing, invalid or deleted; only the first row is read.
+            Get_商品名 = False
 
-        ' レコードが取得できた場合
-        If sqlDataReader.Read Then
-            ' 商品名称を取得
-            goodsName = sqlDataReader("商品名").ToString()
-            makerName = sqlDataReader("名称").ToString()
-            units(0) = NullToInt(sqlDataReader("売上単価後1"))
-            units(1) = NullToInt(sqlDataReader("売上単価後2"))
-            units(2) = NullToInt(sqlDataReader("売上単価後3"))
-            units(3) = NullToInt(sqlDataReader("売上単価後4"))
-            units(4) = NullToInt(sqlDataReader("売上単価後5"))
+            ' レコードが取得できた場合
+            If sqlDataReader.Read Then
+                ' 商品名称を取得
+                goodsName = sqlDataReader("商品名").ToString()
+                makerName = sqlDataReader("名称").ToString()
+                units(0) = NullToInt(sqlDataReader("売上単価後1"))
+                units(1) = NullToInt(sqlDataReader("売上単価後2"))
+                units(2) = NullToInt(sqlDataReader("売上単価後3"))
+                units(3) = NullToInt(sqlDataReader("売上単価後4"))
+                units(4) = NullToInt(sqlDataReader("売上単価後5"))
 
-            Get_商品名 = True
-        End If
+                Get_商品名 = True
+            End If
+        Finally
+            ' DBクローズ
+            If sqlDataReader IsNot Nothing Then sqlDataReader.Close()
 
-        ' DBクローズ
-        sqlDataReader.Close()
+            ' Disposeの実行
+            sqlCommand.Dispose()
 
-        ' Disposeの実行
-        sqlCommand.Dispose()
+            ' Clear
+            sqlParamater = Nothing
+            sqlCommand = Nothing
 
-        ' Clear
-        sqlParamater = Nothing
-        sqlCommand = Nothing
-
-        ' DBクローズ
-        sqlConnection.Close()
-        sqlConnection.Dispose()
+            ' DBクローズ
+            sqlConnection.Close()
+            sqlConnection.Dispose()
+        End Try
 
     End Function
 
