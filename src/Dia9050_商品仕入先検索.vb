@@ -15,7 +15,7 @@ Public Class Dia_商品仕入先検索
     ''' <remarks></remarks>
     Private Structure STRUCT_LOCA
         Public isChangeFlg As Boolean       ' データ変更有りフラグ
-        Public isLoaded As Boolean          ' 読込中フラグ
+        Public isLoading As Boolean         ' 読込中フラグ
         Public strConnectionString As String
         Public strAppTitle As String
         Public int仕入先CD As Integer
@@ -433,7 +433,7 @@ Public Class Dia_商品仕入先検索
                                                    ByVal e As System.EventArgs) Handles MyBase.Load
         ' While set, tabStock_Selected skips Get_List, so adding tabs in Get_Stock does not query
         ' with a half-built tab set.
-        m_Local.isLoaded = True
+        m_Local.isLoading = True
         ' 初期化 
         Init_Form()
 
@@ -442,11 +442,11 @@ Public Class Dia_商品仕入先検索
 
         Get_Stock()
 
-        m_Local.isLoaded = False
+        m_Local.isLoading = False
 
         If 0 < tabStock.TabCount Then
             ' Moving to -1 and then to 0 makes the Selected event fire for tab 0 even though it is
-            ' already selected, so the first list loads once after isLoaded is cleared.
+            ' already selected, so the first list loads once after isLoading is cleared.
             tabStock.SelectedIndex = -1
             tabStock.SelectedIndex = 0
         End If
@@ -666,7 +666,7 @@ Public Class Dia_商品仕入先検索
     Private Sub tabStock_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles tabStock.Selected
         ' Skipped while Load is adding tabs; the forced reselect after loading runs the first
         ' query.
-        If m_Local.isLoaded = True Then Exit Sub
+        If m_Local.isLoading = True Then Exit Sub
 
         ' データの取得、まとめて表示する
         Get_List()
