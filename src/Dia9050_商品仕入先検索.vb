@@ -241,7 +241,6 @@ Public Class Dia_商品仕入先検索
         ' One array is reused for every row. Its order follows the grid columns 単価, 名称, TEL, FAX,
         ' 担当者, 仕入先, and 商品種別 stays empty.
         Dim strList(5) As String
-        Dim w_Flg As Boolean = False
 
         Try
             w_Drd = sqlCommand.ExecuteReader
