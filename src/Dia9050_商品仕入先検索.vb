@@ -247,19 +247,19 @@ Public Class Dia_商品仕入先検索
 
             Do While w_Drd.Read()
 
-                Dim dblCnt As Double = ValEx(CType(tabStock.TabPages(tabStock.SelectedIndex).Tag, String))
+                Dim dbl商品種別CD As Double = ValEx(CType(tabStock.TabPages(tabStock.SelectedIndex).Tag, String))
 
-                If dblCnt = 1 Then
+                If dbl商品種別CD = 1 Then
                     ' The cell gets preformatted text, e.g. 12345 becomes "12,345"; the column's
                     ' N0 format does not apply to a string value.
                     strList(0) = NullToInt(w_Drd("仕入単価後1")).ToString("#,##0")
-                ElseIf dblCnt = 2 Then
+                ElseIf dbl商品種別CD = 2 Then
                     strList(0) = NullToInt(w_Drd("仕入単価後2")).ToString("#,##0")
-                ElseIf dblCnt = 3 Then
+                ElseIf dbl商品種別CD = 3 Then
                     strList(0) = NullToInt(w_Drd("仕入単価後3")).ToString("#,##0")
-                ElseIf dblCnt = 4 Then
+                ElseIf dbl商品種別CD = 4 Then
                     strList(0) = NullToInt(w_Drd("仕入単価後4")).ToString("#,##0")
-                ElseIf dblCnt = 5 Then
+                ElseIf dbl商品種別CD = 5 Then
                     strList(0) = NullToInt(w_Drd("仕入単価後5")).ToString("#,##0")
                 End If
 
