@@ -497,7 +497,7 @@ Public Class Dia_商品仕入先検索
         sqlBuffer = sqlBuffer & " FROM"
         sqlBuffer = sqlBuffer & " (SELECT 商品CD, 商品名, MAKERCD, 売上単価後1, 売上単価後2, 売上単価後3, 売上単価後4, 売上単価後5"
         sqlBuffer = sqlBuffer & " FROM M_20_商品"
-        sqlBuffer = sqlBuffer & " WHERE 商品CD = @" & "商品CD"
+        sqlBuffer = sqlBuffer & " WHERE 商品CD = @商品CD"
         sqlBuffer = sqlBuffer & " AND ISNULL(有効FLG, 0) = 0"
         sqlBuffer = sqlBuffer & " AND ISNULL(削除済FLG, 0) = 0) AS 商品"
         ' LEFT JOIN keeps a product that has no maker entry; its 名称 is DBNull, and ToString gives
@@ -518,7 +518,7 @@ Public Class Dia_商品仕入先検索
         sqlCommand = New SqlClient.SqlCommand(sqlBuffer, sqlConnection)
 
         ' SQLパラーメータの設定 
-        sqlParamater = New SqlClient.SqlParameter("@" & "商品CD", goods)
+        sqlParamater = New SqlClient.SqlParameter("@商品CD", goods)
 
         ' SQL接続
         sqlConnection.Open()
